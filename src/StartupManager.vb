@@ -289,7 +289,7 @@ Public Class StartupManager
         Dim sm As New StartupManager
         sm.startup_items_scan()
         Dim removed_startups As New List(Of String)
-        For Each i As ListViewItem In sm.lbStartup.Items
+        For Each i As ListViewItem In sm.lbStartup.Items.Cast(Of ListViewItem).ToArray()
             Dim type As String = i.SubItems(1).Text
             Dim entry As String = i.SubItems(0).Text
             If i.Tag.ToString.EndsWith(API.translate_string("Can be safely removed.")) Then
