@@ -22,7 +22,7 @@ Namespace Global.System_Ninja
                     Next
                 End If
             End If
-            If text IsNot Nothing AndAlso translations.ContainsKey(text) Then Return translations(text)
+            If translations.ContainsKey(text) Then Return translations(text)
             Return text
         End Function
 
