@@ -98,7 +98,7 @@ Public Class StartupManager
         'get startup items in registry
         Dim rg As RegistryKey
         'Run keys
-        rg = Registry.LocalMachine.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run", True)
+        rg = Registry.LocalMachine.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run")
         For nv As Integer = 0 To UBound(rg.GetValueNames)
             ' Trims double quotes only at the ends of the command, so "C:\app.exe" in quotes
             ' becomes C:\app.exe.
@@ -107,7 +107,7 @@ Public Class StartupManager
         ' From here to the end of the scan, a missing key or failed read no longer stops the
         ' method. Execution continues with the next statement.
         On Error Resume Next
-        rg = Registry.LocalMachine.OpenSubKey("Software\WOW6432Node\Microsoft\Windows\CurrentVersion\Run", True)
+        rg = Registry.LocalMachine.OpenSubKey("Software\WOW6432Node\Microsoft\Windows\CurrentVersion\Run")
         For nv As Integer = 0 To UBound(rg.GetValueNames)
             ' 32-bit view entries get the same label as the native key. DeleteStartup clears all
             ' four keys anyway.
@@ -127,12 +127,12 @@ Public Class StartupManager
 
         'RunOnce keys
         On Error Resume Next
-        rg = Registry.LocalMachine.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\RunOnce", True)
+        rg = Registry.LocalMachine.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\RunOnce")
         For nv As Integer = 0 To UBound(rg.GetValueNames)
             add_item(rg.GetValueNames(nv), "HKLM:RunOnce", rg.GetValue(rg.GetValueNames(nv)).ToString().Trim(Chr(34)))
         Next
         On Error Resume Next
-        rg = Registry.LocalMachine.OpenSubKey("Software\WOW6432Node\Microsoft\Windows\CurrentVersion\RunOnce", True)
+        rg = Registry.LocalMachine.OpenSubKey("Software\WOW6432Node\Microsoft\Windows\CurrentVersion\RunOnce")
         For nv As Integer = 0 To UBound(rg.GetValueNames)
             add_item(rg.GetValueNames(nv), "HKLM:RunOnce", rg.GetValue(rg.GetValueNames(nv)).ToString().Trim(Chr(34)))
         Next
@@ -297,6 +297,7 @@ Public Class StartupManager
                 removed_startups.Add(entry)
             End If
         Next
+        sm.Dispose()
         Return removed_startups
     End Function
 
