@@ -10,7 +10,7 @@ Public Class StartupManager
     Dim itm As ListViewItem
     Dim recog As New StartupData
 
-    Private Sub Form1_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub StartupManager_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         lbStartup.Columns.Clear()
         ' Columns line up with the buffer slots: 0 is the entry name, 1 is the source label, 2 is
         ' the command or data.
