@@ -66,14 +66,14 @@ Public Class StartupManager
         If IO.Directory.Exists(dir) Then
             For Each t In My.Computer.FileSystem.GetFiles(dir, FileIO.SearchOption.SearchTopLevelOnly)
                 If Not t.EndsWith("desktop.ini") Then
-                    Dim ot As String = t.Replace(dir & "\", "")
-                    str(0) = ot
+                    Dim fileName As String = t.Replace(dir & "\", "")
+                    str(0) = fileName
                     str(1) = API.translate_string("User Startup")
                     If t.EndsWith(".lnk") Then str(2) = API.translate_string("Data not available")
                     itm = New ListViewItem(str)
                     ' Startup folder entries are looked up by file name only, while scheduled
                     ' tasks are looked up by full path.
-                    itm.Tag = API.translate_string(recog.GetDetails(ot))
+                    itm.Tag = API.translate_string(recog.GetDetails(fileName))
                     lbStartup.Items.Add(itm)
                 End If
             Next
@@ -84,12 +84,12 @@ Public Class StartupManager
         If IO.Directory.Exists(dir) Then
             For Each t In My.Computer.FileSystem.GetFiles(dir, FileIO.SearchOption.SearchTopLevelOnly)
                 If Not t.EndsWith("desktop.ini") Then
-                    Dim ot As String = t.Replace(dir & "\", "")
-                    str(0) = ot
+                    Dim fileName As String = t.Replace(dir & "\", "")
+                    str(0) = fileName
                     str(1) = API.translate_string("Common Startup")
                     str(2) = API.translate_string("Data not available")
                     itm = New ListViewItem(str)
-                    itm.Tag = API.translate_string(recog.GetDetails(ot))
+                    itm.Tag = API.translate_string(recog.GetDetails(fileName))
                     lbStartup.Items.Add(itm)
                 End If
             Next
