@@ -171,8 +171,7 @@ Public Class StartupManager
 
     Private Function item_already_exists(ByVal item As String) As Boolean
         For Each itm As ListViewItem In lbStartup.Items
-            Dim cur_itm As String = itm.SubItems(0).Text
-            If cur_itm = item Then Return True
+            If itm.SubItems(0).Text = item Then Return True
         Next
         Return False
     End Function
