@@ -102,7 +102,7 @@ Public Class StartupManager
         For nv As Integer = 0 To UBound(rg.GetValueNames)
             ' Trims double quotes only at the ends of the command, so "C:\app.exe" in quotes
             ' becomes C:\app.exe.
-            add_item(rg.GetValueNames(nv), "HKLM:Run", rg.GetValue(rg.GetValueNames(nv)).ToString().Trim(Chr(34)))
+            add_item(rg.GetValueNames(nv), "HKLM:Run", rg.GetValue(rg.GetValueNames(nv)).ToString().Trim(ControlChars.Quote))
         Next
         ' From here to the end of the scan, a missing key or failed read no longer stops the
         ' method. Execution continues with the next statement.
@@ -111,40 +111,40 @@ Public Class StartupManager
         For nv As Integer = 0 To UBound(rg.GetValueNames)
             ' 32-bit view entries get the same label as the native key. DeleteStartup clears all
             ' four keys anyway.
-            add_item(rg.GetValueNames(nv), "HKLM:Run", rg.GetValue(rg.GetValueNames(nv)).ToString().Trim(Chr(34)))
+            add_item(rg.GetValueNames(nv), "HKLM:Run", rg.GetValue(rg.GetValueNames(nv)).ToString().Trim(ControlChars.Quote))
         Next
 
         On Error Resume Next
         rg = Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run", True)
         For nv As Integer = 0 To UBound(rg.GetValueNames)
-            add_item(rg.GetValueNames(nv), "HKCU:Run", rg.GetValue(rg.GetValueNames(nv)).ToString().Trim(Chr(34)))
+            add_item(rg.GetValueNames(nv), "HKCU:Run", rg.GetValue(rg.GetValueNames(nv)).ToString().Trim(ControlChars.Quote))
         Next
         On Error Resume Next
         rg = Registry.CurrentUser.OpenSubKey("Software\WOW6432Node\Microsoft\Windows\CurrentVersion\Run", True)
         For nv As Integer = 0 To UBound(rg.GetValueNames)
-            add_item(rg.GetValueNames(nv), "HKCU:Run", rg.GetValue(rg.GetValueNames(nv)).ToString().Trim(Chr(34)))
+            add_item(rg.GetValueNames(nv), "HKCU:Run", rg.GetValue(rg.GetValueNames(nv)).ToString().Trim(ControlChars.Quote))
         Next
 
         'RunOnce keys
         On Error Resume Next
         rg = Registry.LocalMachine.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\RunOnce")
         For nv As Integer = 0 To UBound(rg.GetValueNames)
-            add_item(rg.GetValueNames(nv), "HKLM:RunOnce", rg.GetValue(rg.GetValueNames(nv)).ToString().Trim(Chr(34)))
+            add_item(rg.GetValueNames(nv), "HKLM:RunOnce", rg.GetValue(rg.GetValueNames(nv)).ToString().Trim(ControlChars.Quote))
         Next
         On Error Resume Next
         rg = Registry.LocalMachine.OpenSubKey("Software\WOW6432Node\Microsoft\Windows\CurrentVersion\RunOnce")
         For nv As Integer = 0 To UBound(rg.GetValueNames)
-            add_item(rg.GetValueNames(nv), "HKLM:RunOnce", rg.GetValue(rg.GetValueNames(nv)).ToString().Trim(Chr(34)))
+            add_item(rg.GetValueNames(nv), "HKLM:RunOnce", rg.GetValue(rg.GetValueNames(nv)).ToString().Trim(ControlChars.Quote))
         Next
         On Error Resume Next
         rg = Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\RunOnce", True)
         For nv As Integer = 0 To UBound(rg.GetValueNames)
-            add_item(rg.GetValueNames(nv), "HKCU:RunOnce", rg.GetValue(rg.GetValueNames(nv)).ToString().Trim(Chr(34)))
+            add_item(rg.GetValueNames(nv), "HKCU:RunOnce", rg.GetValue(rg.GetValueNames(nv)).ToString().Trim(ControlChars.Quote))
         Next
         On Error Resume Next
         rg = Registry.CurrentUser.OpenSubKey("Software\WOW6432Node\Microsoft\Windows\CurrentVersion\RunOnce", True)
         For nv As Integer = 0 To UBound(rg.GetValueNames)
-            add_item(rg.GetValueNames(nv), "HKCU:RunOnce", rg.GetValue(rg.GetValueNames(nv)).ToString().Trim(Chr(34)))
+            add_item(rg.GetValueNames(nv), "HKCU:RunOnce", rg.GetValue(rg.GetValueNames(nv)).ToString().Trim(ControlChars.Quote))
         Next
         Me.Cursor = Cursors.Default
     End Sub
